@@ -1,0 +1,348 @@
+Imports System.Windows
+Imports System.IO
+Imports System.Drawing.Drawing2D
+
+Public Class Form1
+
+
+    Dim cname, jname
+    Dim temp = 0
+    Dim verify
+    Dim address As String
+    Dim WithEvents tmrStatus As New Timer With {.Interval = 100, .Enabled = True}
+
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+
+        Try
+
+            Dim startinfo As New ProcessStartInfo("cmd", "/k mkdir c:\jarfiles")
+            startinfo.UseShellExecute = True
+            startinfo.WorkingDirectory = ""
+            startinfo.Verb = "runas"
+            startinfo.WindowStyle = ProcessWindowStyle.Hidden
+            Process.Start(startinfo)
+
+            cmdclose()
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+
+    Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
+
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Label2.ForeColor = Color.Black
+        Label1.Text = "Select your java file"
+        Label2.Text = "Not Started"
+        ProgressBar1.Value = 0
+        OpenFileDialog1.Title = "Select your Java file"
+        OpenFileDialog1.Filter = "Java Files (*.java)|*.java|All Files (*.*)|*.*"
+        OpenFileDialog1.ShowDialog()
+        Label1.Text = OpenFileDialog1.FileName
+        address = Label1.Text
+
+
+        If Label1.Text = "" Then
+            Label1.Text = "Select your java file"
+        End If
+
+        Dim length = Label1.Text.Length
+
+        If length > 25 Then
+            Label1.Text = "Java file selected"
+        End If
+
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+
+
+        If (Label1.Text = "Select your java file") Or Label1.Text = "" Then
+            MessageBox.Show("Select java file to convert", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Button1.PerformClick()
+
+        Else
+            Label2.Text = "Working"
+            Label2.ForeColor = Color.Yellow
+            copy()
+        End If
+
+
+    End Sub
+
+    Function copy()
+
+        Dim String1 As String
+        Dim length As String, result As String(), arguments As String
+
+        Try
+
+            String1 = address
+            length = (String1.Substring(String1.LastIndexOf("\") + 1))
+            result = length.Split(".")
+
+            Dim output = result(0)
+            verify = result(1)
+
+            If verify = "java" Then
+
+                jname = output
+                cname = "Main-Class: " & output
+
+                Dim copyCommand As String = "/k copy """
+                arguments = copyCommand & String1 & """"
+                Dim startinfo As New ProcessStartInfo("cmd", arguments)
+                startinfo.UseShellExecute = True
+                startinfo.WorkingDirectory = ""
+                startinfo.Verb = "runas"
+                startinfo.WindowStyle = ProcessWindowStyle.Hidden
+                Process.Start(startinfo)
+                Label2.Text = "Working"
+
+                cmdclose()
+                add1()
+
+            Else
+                Label2.Text = "Not Started"
+                MessageBox.Show("Select a valid java file", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Button1.PerformClick()
+
+            End If
+        Catch ex As Exception
+            Label2.Text = "Not Started"
+            MessageBox.Show("The file path is not valid", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Button1.PerformClick()
+
+        End Try
+
+        Return 0
+    End Function
+
+    Public Function cmdclose()
+
+        Try
+
+            Dim startinfo As New ProcessStartInfo("cmd", "/k Taskkill /IM cmd.exe /F ")
+            startinfo.UseShellExecute = True
+            startinfo.WorkingDirectory = ""
+            startinfo.Verb = "runas"
+            startinfo.WindowStyle = ProcessWindowStyle.Hidden
+            Process.Start(startinfo)
+
+        Catch ex As Exception
+
+        End Try
+
+        Return 0
+    End Function
+
+    Function add1()
+        Try
+            Dim FILE_NAME As String = "manifest.txt"
+
+            Dim TextLine(4) As String
+            TextLine(0) = "Manifest-Version: 1.2"
+            TextLine(1) = cname
+            TextLine(3) = ""
+            TextLine(4) = ""
+
+            Dim loop1 As Integer, objWriter As New System.IO.StreamWriter(FILE_NAME)
+
+            For loop1 = 0 To 2
+                objWriter.WriteLine(TextLine(loop1))
+            Next
+
+            objWriter.Close()
+            perfrom()
+        Catch ex As Exception
+
+
+        End Try
+
+        Return 0
+    End Function
+
+    Function perfrom()
+        Dim argument1
+        argument1 = ("/k javac """ + jname + ".java""")
+        Label2.Text = "Working."
+
+        Try
+            Dim startinfo As New ProcessStartInfo("cmd", argument1)
+
+            startinfo.UseShellExecute = True
+            startinfo.WorkingDirectory = ""
+            startinfo.Verb = "runas"
+            startinfo.WindowStyle = ProcessWindowStyle.Hidden
+            Process.Start(startinfo)
+            cmdclose()
+            Label2.Text = "added manifiest"
+            System.Threading.Thread.Sleep(1000)
+            done()
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+        End Try
+
+        Return 0
+    End Function
+
+    Function done()
+        Dim arguments1, arguments2
+        loadForm2(ProgressBar1)
+        arguments1 = ("/k jar cvfm """ + jname + ".jar"" manifest.txt """ + jname + ".class""")
+        arguments2 = ("/k javac " + jname + ".java")
+
+        Try
+            Dim startinfo As New ProcessStartInfo("cmd", arguments1)
+
+            startinfo.UseShellExecute = True
+            startinfo.WorkingDirectory = ""
+            startinfo.Verb = "runas"
+            startinfo.WindowStyle = ProcessWindowStyle.Hidden
+            Process.Start(startinfo)
+            Label2.Text = "Completed"
+            System.Threading.Thread.Sleep(1000)
+            apply()
+            cmdclose()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message.ToString)
+        End Try
+
+        Return 0
+    End Function
+
+    Sub loadForm2(ByVal ProgressBarToUse As ProgressBar)
+
+        With ProgressBarToUse
+            .Value = 0
+            Threading.Thread.Sleep(200)
+            Label2.Text = "Working."
+            .Value = 10
+            Threading.Thread.Sleep(450)
+            .Value = 50
+            Label2.Text = "Working.."
+            Threading.Thread.Sleep(450)
+            .Value = 70
+            Label2.Text = "Working..."
+            Threading.Thread.Sleep(450)
+            .Value = 100
+        End With
+
+        If ProgressBar1.Value = 100 Then
+            Label2.Text = "Completed"
+            Label2.ForeColor = Color.LimeGreen
+            Threading.Thread.Sleep(1000)
+        End If
+
+    End Sub
+
+    Private Sub tmrStatus_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrStatus.Tick
+
+        If ProgressBar1.Value = 100 Then
+            tmrStatus.Enabled = False
+        End If
+
+    End Sub
+
+    Private Sub ProgressBar1_Click(sender As Object, e As EventArgs) Handles ProgressBar1.Click
+
+    End Sub
+
+    Private Sub Label5_Click(sender As Object, e As EventArgs) Handles Label5.Click
+
+    End Sub
+
+    Private Sub Label5_MouseClick(sender As Object, e As MouseEventArgs) Handles Label5.MouseClick
+
+        Label5.Text = "DevStudio"
+        Label5.ForeColor = Color.Maroon
+        Dim myFont As New Font("Microsoft Sans Serif", 8, FontStyle.Underline)
+        Label5.Font = myFont
+        Dim arguments1 = "http://www.devstudio.example"
+        Process.Start(arguments1)
+        Label5.Cursor = Cursors.Hand
+        LinkLabel1.Visible = False
+
+    End Sub
+
+
+    Private Sub Label5_MouseHover(sender As Object, e As EventArgs) Handles Label5.MouseHover
+
+
+        Dim myFont As New Font("Microsoft Sans Serif", 8, FontStyle.Underline)
+        Label5.Font = myFont
+
+        Label5.Text = "DevStudio"
+        Label5.Cursor = Cursors.Hand
+        Label5.ForeColor = Color.Maroon
+        LinkLabel1.Visible = False
+
+    End Sub
+
+    Private Sub Label5_MouseLeave(sender As Object, e As EventArgs) Handles Label5.MouseLeave
+
+
+        Dim myFont As New Font("Microsoft Sans Serif", 8, FontStyle.Regular)
+        Label5.Font = myFont
+        Label5.ForeColor = Color.Black
+        Label5.Cursor = Cursors.Arrow
+        Label5.Text = "Developed by"
+        LinkLabel1.Visible = True
+
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+
+        Dim arg = "https://www.facebook.com/arun.example"
+        Process.Start(arg)
+    End Sub
+
+    Function apply()
+
+        Me.Refresh()
+
+        System.Threading.Thread.Sleep(500)
+        Dim argument
+        Dim a, s, source, destination, b As String
+        Dim ind = address.LastIndexOf("\")
+        source = address.Substring(0, ind + 1)
+        destination = "C:\jarfiles"
+
+
+        a = "/k copy """
+        s = ".jar"""
+        b = " "
+
+        argument = (a + jname + s + b + destination)
+
+        Try
+
+            Dim startinfo As New ProcessStartInfo("cmd", argument)
+
+            startinfo.UseShellExecute = True
+            startinfo.WorkingDirectory = ""
+            startinfo.Verb = "runas"
+            startinfo.WindowStyle = ProcessWindowStyle.Hidden
+            Process.Start(startinfo)
+            cmdclose()
+
+        Catch ex As Exception
+            System.Threading.Thread.Sleep(1000)
+            If temp = 0 Then
+                temp = 1
+                apply()
+            End If
+
+        End Try
+
+        System.Threading.Thread.Sleep(500)
+        Process.Start(destination)
+        Return 0
+    End Function
+
+End Class
