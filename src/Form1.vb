@@ -82,7 +82,7 @@ Public Class Form1
         Try
 
             String1 = address
-            length = (String1.Substring(String1.LastIndexOf("\") + 1))
+            length = (String1.Substring(String1.LastIndexOf(Path.DirectorySeparatorChar) + 1))
             result = length.Split(".")
 
             Dim output = result(0)
