@@ -9,18 +9,19 @@ Public Class Form1
     Dim temp = 0
     Dim verify
     Dim address As String
+    Dim shell As Process
     Dim WithEvents tmrStatus As New Timer With {.Interval = 100, .Enabled = True}
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Try
 
-            Dim startinfo As New ProcessStartInfo("cmd", "/k mkdir c:\jarfiles")
+            Dim startinfo As New ProcessStartInfo("cmd", "/c mkdir c:\jarfiles")
             startinfo.UseShellExecute = True
             startinfo.WorkingDirectory = ""
             startinfo.Verb = "runas"
             startinfo.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(startinfo)
+            shell = Process.Start(startinfo)
 
             cmdclose()
         Catch ex As Exception
@@ -93,14 +94,14 @@ Public Class Form1
                 jname = output
                 cname = "Main-Class: " & output
 
-                Dim copyCommand As String = "/k copy """
+                Dim copyCommand As String = "/c copy """
                 arguments = copyCommand & String1 & """"
                 Dim startinfo As New ProcessStartInfo("cmd", arguments)
                 startinfo.UseShellExecute = True
                 startinfo.WorkingDirectory = ""
                 startinfo.Verb = "runas"
                 startinfo.WindowStyle = ProcessWindowStyle.Hidden
-                Process.Start(startinfo)
+                shell = Process.Start(startinfo)
                 Label2.Text = "Working"
 
                 cmdclose()
@@ -126,12 +127,7 @@ Public Class Form1
 
         Try
 
-            Dim startinfo As New ProcessStartInfo("cmd", "/k Taskkill /IM cmd.exe /F ")
-            startinfo.UseShellExecute = True
-            startinfo.WorkingDirectory = ""
-            startinfo.Verb = "runas"
-            startinfo.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(startinfo)
+            shell.WaitForExit()
 
         Catch ex As Exception
 
@@ -168,7 +164,7 @@ Public Class Form1
 
     Function perfrom()
         Dim argument1
-        argument1 = ("/k javac """ + jname + ".java""")
+        argument1 = ("/c javac """ + jname + ".java""")
         Label2.Text = "Working."
 
         Try
@@ -178,7 +174,7 @@ Public Class Form1
             startinfo.WorkingDirectory = ""
             startinfo.Verb = "runas"
             startinfo.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(startinfo)
+            shell = Process.Start(startinfo)
             cmdclose()
             Label2.Text = "added manifiest"
             System.Threading.Thread.Sleep(1000)
@@ -194,7 +190,7 @@ Public Class Form1
     Function done()
         Dim arguments1, arguments2
         loadForm2(ProgressBar1)
-        arguments1 = ("/k jar cvfm """ + jname + ".jar"" manifest.txt """ + jname + ".class""")
+        arguments1 = ("/c jar cvfm """ + jname + ".jar"" manifest.txt """ + jname + ".class""")
         arguments2 = ("/k javac " + jname + ".java")
 
         Try
@@ -204,7 +200,8 @@ Public Class Form1
             startinfo.WorkingDirectory = ""
             startinfo.Verb = "runas"
             startinfo.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(startinfo)
+            shell = Process.Start(startinfo)
+            cmdclose()
             Label2.Text = "Completed"
             System.Threading.Thread.Sleep(1000)
             apply()
@@ -314,7 +311,7 @@ Public Class Form1
         destination = "C:\jarfiles"
 
 
-        a = "/k copy """
+        a = "/c copy """
         s = ".jar"""
         b = " "
 
@@ -328,7 +325,7 @@ Public Class Form1
             startinfo.WorkingDirectory = ""
             startinfo.Verb = "runas"
             startinfo.WindowStyle = ProcessWindowStyle.Hidden
-            Process.Start(startinfo)
+            shell = Process.Start(startinfo)
             cmdclose()
 
         Catch ex As Exception

@@ -25,7 +25,7 @@ Public Class Form1Tests
     Sub StartShowsTheFormAndMakesJarfiles()
         Assert.Equal("Jar Convertor v1.0", form.Text)
         Assert.Equal("Not Started", form.Label2.Text)
-        Assert.True(WaitFor(Function() Directory.Exists(Path.Combine(drive, "jarfiles"))))
+        Assert.True(Directory.Exists(Path.Combine(drive, "jarfiles")))
     End Sub
 
     <Fact>
@@ -51,7 +51,7 @@ Public Class Form1Tests
         Assert.Equal(100, form.ProgressBar1.Value)
         Assert.Contains("Main-Class: Hello", File.ReadAllLines(Path.Combine(drive, "manifest.txt")))
         Dim jar = Path.Combine(drive, "jarfiles", "Hello.jar")
-        Assert.True(WaitFor(Function() File.Exists(jar) AndAlso Run("java", "-jar """ & jar & """") = "Hello from the jar"))
+        Assert.Equal("Hello from the jar", Run("java", "-jar """ & jar & """"))
     End Sub
 
     <Fact>
@@ -103,15 +103,6 @@ Public Class Form1Tests
         captions.Add(dialog.Text)
         If replies.Count > 0 Then replies.Dequeue()(dialog) Else dialog.Close()
     End Sub
-
-    ' The stand-ins for cmd.exe work on after the program has started them.
-    Private Shared Function WaitFor(done As Func(Of Boolean)) As Boolean
-        For i = 1 To 100
-            If done() Then Return True
-            Threading.Thread.Sleep(100)
-        Next
-        Return False
-    End Function
 
     Private Shared Function Run(program As String, arguments As String) As String
         Dim start As New ProcessStartInfo(program, arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
