@@ -25,7 +25,7 @@ Public Class Form1
 
             cmdclose()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString)
         End Try
 
     End Sub
@@ -155,7 +155,7 @@ Public Class Form1
             objWriter.Close()
             perfrom()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString)
 
         End Try
 
@@ -176,6 +176,7 @@ Public Class Form1
             startinfo.WindowStyle = ProcessWindowStyle.Hidden
             shell = Process.Start(startinfo)
             cmdclose()
+            If shell.ExitCode <> 0 Then Throw New Exception("javac could not compile " + jname + ".java")
             Label2.Text = "added manifiest"
             System.Threading.Thread.Sleep(1000)
             done()

@@ -55,6 +55,21 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Sub ConvertSaysSoAndStopsWhenAStepFails()
+        Dim manifest = Directory.CreateDirectory(Path.Combine(drive, "manifest.txt")) ' cannot be written as a file
+        Browse(Write("Hello.java", "public class Hello { }"))
+        captions.Clear()
+        form.Button2.PerformClick()
+        Assert.Single(captions)
+
+        manifest.Delete()
+        Browse(Write("Hello.java", "public class Hello { not java }"))
+        form.Button2.PerformClick()
+        Assert.Equal(0, form.ProgressBar1.Value)
+        Assert.Empty(Directory.GetFiles(drive, "*.jar", SearchOption.AllDirectories))
+    End Sub
+
+    <Fact>
     Sub ConvertWarnsAndBrowsesAgainWithoutAJavaFile()
         For Each chosen In {Nothing, Write("notes.txt"), Write("Hello")}
             If chosen IsNot Nothing Then Browse(chosen)
