@@ -23,7 +23,7 @@ Public Class Form1
             startinfo.WindowStyle = ProcessWindowStyle.Hidden
             shell = Process.Start(startinfo)
 
-            cmdclose()
+            waitForShell()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         End Try
@@ -104,8 +104,8 @@ Public Class Form1
                 shell = Process.Start(startinfo)
                 Label2.Text = "Working"
 
-                cmdclose()
-                add1()
+                waitForShell()
+                writeManifest()
 
             Else
                 Label2.Text = "Not Started"
@@ -123,7 +123,7 @@ Public Class Form1
         Return 0
     End Function
 
-    Public Function cmdclose()
+    Public Function waitForShell()
 
         Try
 
@@ -136,7 +136,7 @@ Public Class Form1
         Return 0
     End Function
 
-    Function add1()
+    Function writeManifest()
         Try
             Dim FILE_NAME As String = "manifest.txt"
 
@@ -153,7 +153,7 @@ Public Class Form1
             Next
 
             objWriter.Close()
-            perfrom()
+            compile()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
 
@@ -162,7 +162,7 @@ Public Class Form1
         Return 0
     End Function
 
-    Function perfrom()
+    Function compile()
         Dim argument1
         argument1 = ("/c javac """ + jname + ".java""")
         Label2.Text = "Working."
@@ -175,11 +175,11 @@ Public Class Form1
             startinfo.Verb = "runas"
             startinfo.WindowStyle = ProcessWindowStyle.Hidden
             shell = Process.Start(startinfo)
-            cmdclose()
+            waitForShell()
             If shell.ExitCode <> 0 Then Throw New Exception("javac could not compile " + jname + ".java")
             Label2.Text = "added manifiest"
             System.Threading.Thread.Sleep(1000)
-            done()
+            makeJar()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
@@ -188,9 +188,9 @@ Public Class Form1
         Return 0
     End Function
 
-    Function done()
+    Function makeJar()
         Dim arguments1, arguments2
-        loadForm2(ProgressBar1)
+        showProgress(ProgressBar1)
         arguments1 = ("/c jar cvfm """ + jname + ".jar"" manifest.txt """ + jname + ".class""")
         arguments2 = ("/k javac " + jname + ".java")
 
@@ -202,11 +202,11 @@ Public Class Form1
             startinfo.Verb = "runas"
             startinfo.WindowStyle = ProcessWindowStyle.Hidden
             shell = Process.Start(startinfo)
-            cmdclose()
+            waitForShell()
             Label2.Text = "Completed"
             System.Threading.Thread.Sleep(1000)
-            apply()
-            cmdclose()
+            copyJar()
+            waitForShell()
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
         End Try
@@ -214,7 +214,7 @@ Public Class Form1
         Return 0
     End Function
 
-    Sub loadForm2(ByVal ProgressBarToUse As ProgressBar)
+    Sub showProgress(ByVal ProgressBarToUse As ProgressBar)
 
         With ProgressBarToUse
             .Value = 0
@@ -300,7 +300,7 @@ Public Class Form1
         Process.Start(arg)
     End Sub
 
-    Function apply()
+    Function copyJar()
 
         Me.Refresh()
 
@@ -327,13 +327,13 @@ Public Class Form1
             startinfo.Verb = "runas"
             startinfo.WindowStyle = ProcessWindowStyle.Hidden
             shell = Process.Start(startinfo)
-            cmdclose()
+            waitForShell()
 
         Catch ex As Exception
             System.Threading.Thread.Sleep(1000)
             If temp = 0 Then
                 temp = 1
-                apply()
+                copyJar()
             End If
 
         End Try
