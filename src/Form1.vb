@@ -6,8 +6,8 @@ Public Class Form1
 
 
     Dim cname, jname
-    Dim temp = 0
-    Dim verify
+    Dim retries = 0
+    Dim extension
     Dim address As String
     Dim shell As Process
     Dim WithEvents tmrStatus As New Timer With {.Interval = 100, .Enabled = True}
@@ -78,18 +78,18 @@ Public Class Form1
     Function copy()
 
         Dim String1 As String
-        Dim length As String, result As String(), arguments As String
+        Dim fileName As String, result As String(), arguments As String
 
         Try
 
             String1 = address
-            length = (String1.Substring(String1.LastIndexOf(Path.DirectorySeparatorChar) + 1))
-            result = length.Split(".")
+            fileName = (String1.Substring(String1.LastIndexOf(Path.DirectorySeparatorChar) + 1))
+            result = fileName.Split(".")
 
             Dim output = result(0)
-            verify = result(1)
+            extension = result(1)
 
-            If verify = "java" Then
+            If extension = "java" Then
 
                 jname = output
                 cname = "Main-Class: " & output
@@ -331,8 +331,8 @@ Public Class Form1
 
         Catch ex As Exception
             System.Threading.Thread.Sleep(1000)
-            If temp = 0 Then
-                temp = 1
+            If retries = 0 Then
+                retries = 1
                 copyJar()
             End If
 
