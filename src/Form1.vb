@@ -25,7 +25,7 @@ Public Class Form1
 
             waitForShell()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -77,25 +77,21 @@ Public Class Form1
 
     Function copy()
 
-        Dim String1 As String
         Dim fileName As String, result As String(), arguments As String
 
         Try
 
-            String1 = address
-            fileName = (String1.Substring(String1.LastIndexOf(Path.DirectorySeparatorChar) + 1))
+            fileName = (address.Substring(address.LastIndexOf(Path.DirectorySeparatorChar) + 1))
             result = fileName.Split(".")
 
-            Dim output = result(0)
             extension = result(1)
 
             If extension = "java" Then
 
-                jname = output
-                cname = "Main-Class: " & output
+                jname = result(0)
+                cname = "Main-Class: " & jname
 
-                Dim copyCommand As String = "/c copy """
-                arguments = copyCommand & String1 & """"
+                arguments = "/c copy """ & address & """"
                 Dim startinfo As New ProcessStartInfo("cmd", arguments)
                 startinfo.UseShellExecute = True
                 startinfo.WorkingDirectory = ""
@@ -155,7 +151,7 @@ Public Class Form1
             objWriter.Close()
             compile()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -182,17 +178,16 @@ Public Class Form1
             makeJar()
 
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
         Return 0
     End Function
 
     Function makeJar()
-        Dim arguments1, arguments2
+        Dim arguments1
         showProgress(ProgressBar1)
         arguments1 = ("/c jar cvfm """ + jname + ".jar"" manifest.txt """ + jname + ".class""")
-        arguments2 = ("/k javac " + jname + ".java")
 
         Try
             Dim startinfo As New ProcessStartInfo("cmd", arguments1)
@@ -208,7 +203,7 @@ Public Class Form1
             copyJar()
             waitForShell()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
 
         Return 0
@@ -261,8 +256,7 @@ Public Class Form1
         Label5.ForeColor = Color.Maroon
         Dim myFont As New Font("Microsoft Sans Serif", 8, FontStyle.Underline)
         Label5.Font = myFont
-        Dim arguments1 = "http://www.devstudio.example"
-        Process.Start(arguments1)
+        Process.Start("http://www.devstudio.example")
         Label5.Cursor = Cursors.Hand
         LinkLabel1.Visible = False
 
@@ -296,8 +290,7 @@ Public Class Form1
 
     Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
 
-        Dim arg = "https://www.facebook.com/arun.example"
-        Process.Start(arg)
+        Process.Start("https://www.facebook.com/arun.example")
     End Sub
 
     Function copyJar()
@@ -306,17 +299,11 @@ Public Class Form1
 
         System.Threading.Thread.Sleep(500)
         Dim argument
-        Dim a, s, source, destination, b As String
-        Dim ind = address.LastIndexOf("\")
-        source = address.Substring(0, ind + 1)
+        Dim destination As String
         destination = "C:\jarfiles"
 
 
-        a = "/c copy """
-        s = ".jar"""
-        b = " "
-
-        argument = (a + jname + s + b + destination)
+        argument = ("/c copy """ + jname + ".jar"" " + destination)
 
         Try
 
